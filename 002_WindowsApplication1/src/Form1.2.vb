@@ -11,7 +11,7 @@ Partial Public Class Form1
     ''' CreateNewForm is marshalled to the UI thread; every other form access here happens on the
     ''' worker thread.
     ''' </summary>
-    Private Sub BackgroundWorker4_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) 'new for move window
+    Private Sub BackgroundWorker4_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker4.DoWork 'new for move window
 
         ' Stays empty unless a branch matches. Each branch overwrites it before use.
         Dim scrolltext As String = String.Empty
@@ -1068,6 +1068,121 @@ Partial Public Class Form1
             namelists.Add(title)
 
         End Try
+
+        Return namelists
+
+    End Function
+
+
+    ''' <summary>
+    ''' Reads a feed of artist and title elements, &lt;artist&gt;ARTIST&lt;/artist&gt;&lt;title&gt;TITLE&lt;/title&gt;.
+    ''' Same shape as the other parsers: artist then title, "-" for both on any failure.
+    ''' </summary>
+    Public Function GetNameADJ(ByVal linkurl As String) 'new function
+
+        Dim namelists As New List(Of String)
+
+        Try
+
+            Dim feed As XDocument = XDocument.Load(linkurl)
+            artist = feed...<artist>.Value.ToUpper
+            title = feed...<title>.Value.ToUpper
+
+        Catch ex As Exception
+
+            artist = "-"
+            title = "-"
+
+        End Try
+
+        namelists.Add(artist)
+        namelists.Add(title)
+
+        Return namelists
+
+    End Function
+
+    ''' <summary>
+    ''' Reads a feed in JSON, {"artist":"ARTIST","title":"TITLE"}.
+    ''' Same shape as the other parsers: artist then title, "-" for both on any failure.
+    ''' </summary>
+    Public Function GetNameMusic(ByVal linkurl As String) 'new function
+
+        Dim namelists As New List(Of String)
+
+        Try
+
+            Dim feed As String = New WebClient().DownloadString(linkurl)
+            Dim song As Dictionary(Of String, Object) = New System.Web.Script.Serialization.JavaScriptSerializer().Deserialize(Of Dictionary(Of String, Object))(feed)
+            artist = song("artist").ToString.ToUpper
+            title = song("title").ToString.ToUpper
+
+        Catch ex As Exception
+
+            artist = "-"
+            title = "-"
+
+        End Try
+
+        namelists.Add(artist)
+        namelists.Add(title)
+
+        Return namelists
+
+    End Function
+
+    ''' <summary>
+    ''' Reads a feed of one line of text, ARTIST - TITLE.
+    ''' Same shape as the other parsers: artist then title, "-" for both on any failure.
+    ''' </summary>
+    Public Function GetNameHybrid(ByVal linkurl As String) 'new function
+
+        Dim namelists As New List(Of String)
+
+        Try
+
+            Dim feed As String = New WebClient().DownloadString(linkurl)
+            Dim parts() As String = feed.Trim.Split(New String() {" - "}, 2, StringSplitOptions.None)
+            artist = parts(0).ToUpper
+            title = parts(1).ToUpper
+
+        Catch ex As Exception
+
+            artist = "-"
+            title = "-"
+
+        End Try
+
+        namelists.Add(artist)
+        namelists.Add(title)
+
+        Return namelists
+
+    End Function
+
+    ''' <summary>
+    ''' Reads a feed of one element with artist and title attributes, &lt;song artist="ARTIST" title="TITLE" /&gt;.
+    ''' Same shape as the other parsers: artist then title, "-" for both on any failure.
+    ''' </summary>
+    Public Function GetNamePop(ByVal linkurl As String) 'new function
+
+        Dim namelists As New List(Of String)
+
+        Try
+
+            Dim feed As XDocument = XDocument.Load(linkurl)
+            artist = feed.Root.Attribute("artist").Value.ToUpper
+            title = feed.Root.Attribute("title").Value.ToUpper
+
+        Catch ex As Exception
+
+            artist = "-"
+            title = "-"
+
+        End Try
+
+        namelists.Add(artist)
+        namelists.Add(title)
 
         Return namelists
 

@@ -14,7 +14,7 @@ Partial Public Class Form1
     ''' After the dialog closes, the record named StationToDelete is removed from userdb.ron and
     ''' dtPeople and the new values are appended to both.
     ''' </summary>
-    Private Sub PictureBox17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox17.Click
         Dim editrec As XNamespace = XNamespace.Get("")
         Dim language As XName = editrec + "Language"
         Dim elementName As XName = editrec + "EditRecord"
@@ -118,7 +118,7 @@ Partial Public Class Form1
     ''' Asks for a stream address and starts playback through BackgroundWorker6; the address goes
     ''' only into My.Settings as the current station, not into the user database.
     ''' </summary>
-    Private Sub KryptonCheckButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KryptonCheckButton9.Click
 
         Dim instantPlayback As XNamespace = XNamespace.Get("")
         Dim language As XName = instantPlayback + "Language"
@@ -185,7 +185,7 @@ again:
     ''' Every hover reloads the settings and language files, so a language change in MySettings.xml
     ''' shows in the next tooltip without a restart.
     ''' </summary>
-    Private Sub KryptonDropButton1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonDropButton1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonDropButton1.MouseHover
         Dim favorites As XNamespace = XNamespace.Get("")
         Dim language As XName = favorites + "Language"
         Dim Τooltip As XName = favorites + "Favorites"
@@ -197,7 +197,7 @@ again:
         ToolTip1.SetToolTip(KryptonDropButton1, xLang.Descendants(Τooltip).Value)
     End Sub
 
-    Private Sub KryptonDropButton2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonDropButton2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonDropButton2.MouseHover
         Dim history As XNamespace = XNamespace.Get("")
         Dim language As XName = history + "Language"
         Dim Τooltip As XName = history + "History"
@@ -209,7 +209,7 @@ again:
         ToolTip1.SetToolTip(KryptonDropButton2, xLang.Descendants(Τooltip).Value)
     End Sub
 
-    Private Sub KryptonCheckButton5_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton5_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton5.MouseHover
         Dim Play As XNamespace = XNamespace.Get("")
         Dim language As XName = Play + "Language"
         Dim Τooltip As XName = Play + "PlayPause"
@@ -221,7 +221,7 @@ again:
         ToolTip1.SetToolTip(KryptonCheckButton5, xLang.Descendants(Τooltip).Value)
     End Sub
 
-    Private Sub KryptonCheckButton4_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton4_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton4.MouseHover
         Dim stop1 As XNamespace = XNamespace.Get("")
         Dim language As XName = stop1 + "Language"
         Dim Τooltip As XName = stop1 + "Stop"
@@ -233,7 +233,7 @@ again:
         ToolTip1.SetToolTip(KryptonCheckButton4, xLang.Descendants(Τooltip).Value)
     End Sub
 
-    Private Sub KryptonCheckButton3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton3.MouseHover
         Dim recording As XNamespace = XNamespace.Get("")
         Dim language As XName = recording + "Language"
         Dim Τooltip As XName = recording + "Recording"
@@ -245,13 +245,13 @@ again:
         ToolTip1.SetToolTip(KryptonCheckButton3, xLang.Descendants(Τooltip).Value)
     End Sub
 
-    Private Sub KryptonCheckButton1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton1.MouseHover
 
         ' This tooltip is fixed text and does not follow the chosen language.
         ToolTip1.SetToolTip(KryptonCheckButton1, "DSP")
     End Sub
 
-    Private Sub KryptonCheckButton2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton2.MouseHover
         Dim stop1 As XNamespace = XNamespace.Get("")
         Dim language As XName = stop1 + "Language"
         Dim Τooltip As XName = stop1 + "Visualizations"
@@ -263,7 +263,7 @@ again:
         ToolTip1.SetToolTip(KryptonCheckButton2, xLang.Descendants(Τooltip).Value)
     End Sub
 
-    Private Sub KryptonCheckButton7_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton7_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton7.MouseHover
         Dim mute As XNamespace = XNamespace.Get("")
         Dim language As XName = mute + "Language"
         Dim Τooltip As XName = mute + "Mute"
@@ -275,7 +275,7 @@ again:
         ToolTip1.SetToolTip(KryptonCheckButton7, xLang.Descendants(Τooltip).Value)
     End Sub
 
-    Private Sub KryptonCheckButton8_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton8_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton8.MouseHover
 
         Dim search As XNamespace = XNamespace.Get("")
         Dim language As XName = search + "Language"
@@ -289,7 +289,7 @@ again:
 
     End Sub
 
-    Private Sub KryptonCheckButton9_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton9_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton9.MouseHover
         Dim startRecording As XNamespace = XNamespace.Get("")
         Dim language As XName = startRecording + "Language"
         Dim Τooltip As XName = startRecording + "InstantPlayback"
@@ -301,7 +301,7 @@ again:
         ToolTip1.SetToolTip(KryptonCheckButton9, xLang.Descendants(Τooltip).Value)
     End Sub
 
-    Private Sub KryptonCheckButton6_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton6_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton6.MouseHover
         Dim options As XNamespace = XNamespace.Get("")
         Dim language As XName = options + "Language"
         Dim Τooltip As XName = options + "Options"
@@ -313,7 +313,7 @@ again:
         ToolTip1.SetToolTip(KryptonCheckButton6, xLang.Descendants(Τooltip).Value)
     End Sub
 
-    Private Sub PictureBox17_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox17_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox17.MouseHover
         Dim editrecord As XNamespace = XNamespace.Get("")
         Dim language As XName = editrecord + "Language"
         Dim elementName As XName = editrecord + "EditRecord"
@@ -325,7 +325,7 @@ again:
         ToolTip1.SetToolTip(PictureBox17, xLang.Descendants(elementName).Value)
     End Sub
 
-    Private Sub PictureBox16_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox16_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox16.MouseHover
         Dim deleterecord As XNamespace = XNamespace.Get("")
         Dim language As XName = deleterecord + "Language"
         Dim elementName As XName = deleterecord + "DeleteRecord"
@@ -337,7 +337,7 @@ again:
         ToolTip1.SetToolTip(PictureBox16, xLang.Descendants(elementName).Value)
     End Sub
 
-    Private Sub PictureBox14_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox14_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox14.MouseHover
         Dim newrecord As XNamespace = XNamespace.Get("")
         Dim language As XName = newrecord + "Language"
         Dim elementName As XName = newrecord + "NewRecord"
@@ -354,7 +354,7 @@ again:
     ''' button's handler on this worker thread rather than the UI thread, so any control that
     ''' handler changes must be updated through Invoke.
     ''' </summary>
-    Private Sub BackgroundWorker6_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker6_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker6.DoWork
         While 1
             If bwresult = False Then Exit While
         End While
@@ -362,11 +362,11 @@ again:
 
     End Sub
 
-    Private Sub PictureBox6_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox6_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox6.MouseHover
         buttonToolTip1.Dispose()
     End Sub
 
-    Private Sub KryptonCheckButton8_MouseHover1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KryptonCheckButton8_MouseHover1(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton8.MouseHover
         buttonToolTip.Dispose()
     End Sub
 
@@ -382,7 +382,7 @@ again:
 
     End Sub
 
-    Private Sub Label9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label9.Click
 
         ' The search handler runs before Checked is changed, so it sees the state from before this
         ' click; each branch then flips the button.

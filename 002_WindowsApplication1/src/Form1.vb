@@ -250,4 +250,157 @@ Partial Public Class Form1
     Private buttonToolTip As ToolTip
     Private buttonToolTip1 As ToolTip
 
+    ''' <summary>
+    ''' The text of an element of the language file that MySettings.xml names. Both files are read
+    ''' on every call, like the handlers in Form1.3.vb do.
+    ''' </summary>
+    Private Function LanguageText(ByVal elementName As String) As String
+        Dim xSettings As XDocument = XDocument.Load(Application.StartupPath & "\MySettings.xml")
+        Dim xLang As XDocument = XDocument.Load(Application.StartupPath & "\Languages\" & xSettings.Descendants("Language").Value & ".xml")
+        Return xLang.Descendants(elementName).Value
+    End Function
+
+    ''' <summary>
+    ''' Fills dtPeople from db.ron and userdb.ron, six comma-separated fields a line, under columns
+    ''' named by the language file. The rows are never accepted, so a row that PictureBox17_Click
+    ''' deletes leaves the table at once.
+    ''' </summary>
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        dtPeople = New DataTable()
+        For Each column As String In {"Station", "Genre", "City", "Country", "Logo", "URL"}
+            dtPeople.Columns.Add(LanguageText(column))
+        Next
+        For Each ron As String In {"db.ron", "userdb.ron"}
+            For Each line As String In File.ReadAllLines(Application.StartupPath & "\Database\" & ron)
+                If line <> "" Then dtPeople.Rows.Add(line.Split(","c))
+            Next
+        Next
+        dvFilter = New DataView(dtPeople)
+        bsPeople.DataSource = dvFilter
+        DataGridView1.DataSource = bsPeople
+        Label3.Text = My.Settings.CurrentName
+        myApiKey = My.Settings.ApiKey
+        Bass.BASS_Init(-1, 44100, BASSInit.BASS_DEVICE_DEFAULT, Handle)
+        CountDB()
+    End Sub
+
+    ''' <summary>
+    ''' The hints stay up until a hover over their control disposes them.
+    ''' </summary>
+    Private Sub Form1_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        buttonToolTip = New ToolTip() With {.IsBalloon = True}
+        buttonToolTip.Show(LanguageText("Search"), KryptonCheckButton8)
+        buttonToolTip1 = New ToolTip() With {.IsBalloon = True}
+        buttonToolTip1.Show(LanguageText("Hint"), PictureBox6)
+    End Sub
+
+    Private Sub CountDB()
+        Label10.Text = LanguageText("Stations") & " " & dtPeople.Rows.Count
+    End Sub
+
+    ''' <summary>
+    ''' Removes the zero-based line index from file.
+    ''' </summary>
+    Private Sub RemoveAtLine(ByVal file As String, ByVal index As Integer)
+        Dim lines As New List(Of String)(IO.File.ReadAllLines(file))
+        lines.RemoveAt(index)
+        IO.File.WriteAllLines(file, lines)
+    End Sub
+
+    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If e.RowIndex < 0 Then Exit Sub
+        currentrow = e.RowIndex
+        Dim cells As DataGridViewCellCollection = DataGridView1.Rows(currentrow).Cells
+        StationToDelete = cells(0).Value
+        GenreToEdit = cells(1).Value
+        CityToEdit = cells(2).Value
+        CountryToEdit = cells(3).Value
+        LogoToDelete = cells(4).Value
+        URLToEdit = cells(5).Value
+        PictureBox16.Enabled = True
+        PictureBox16.Image = New Bitmap(My.Resources.delrec)
+        PictureBox17.Enabled = True
+        PictureBox17.Image = New Bitmap(My.Resources.editrec)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the search box, or closes it and shows every station again. Label9_Click calls this
+    ''' before it flips Checked, so the box's own visibility tells which.
+    ''' </summary>
+    Private Sub KryptonCheckButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KryptonCheckButton8.Click
+        TextBox1.Visible = Not TextBox1.Visible
+        If TextBox1.Visible Then TextBox1.Focus() Else TextBox1.Text = ""
+    End Sub
+
+    Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
+        dvFilter.RowFilter = "[" & dtPeople.Columns(0).ColumnName & "] LIKE '%" & TextBox1.Text.Replace("'", "''") & "%'"
+    End Sub
+
+    ''' <summary>
+    ''' Play and pause: with no stream it opens My.Settings.CurrentURL and plays it. It also runs on
+    ''' BackgroundWorker6's thread, so it changes controls through Invoke only.
+    ''' </summary>
+    Private Sub KryptonCheckButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KryptonCheckButton5.Click
+        If strm = 0 Then
+            strm = Bass.BASS_StreamCreateURL(My.Settings.CurrentURL, 0, BASSFlag.BASS_DEFAULT, Nothing, IntPtr.Zero)
+            If strm = 0 Then
+                SetLabel_ThreadSafe(TStatuslb1, LanguageText("StreamError") & " " & CInt(Bass.BASS_ErrorGetCode()))
+                Exit Sub
+            End If
+        ElseIf Bass.BASS_ChannelIsActive(strm) = BASSActive.BASS_ACTIVE_PLAYING Then
+            Bass.BASS_ChannelPause(strm)
+            SetLabel_ThreadSafe(TStatuslb1, LanguageText("Paused"))
+            Exit Sub
+        End If
+        Bass.BASS_ChannelPlay(strm, False)
+        SetLabel_ThreadSafe(TStatuslb1, LanguageText("Playing"))
+    End Sub
+
+    Private Sub KryptonCheckButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KryptonCheckButton4.Click
+        Bass.BASS_ChannelStop(strm)
+        Bass.BASS_StreamFree(strm)
+        strm = 0
+        SetLabel_ThreadSafe(TStatuslb1, LanguageText("Stopped"))
+    End Sub
+
+    Public Sub SetLabel_ThreadSafe(ByVal Label As System.Windows.Forms.Label, ByVal text As String)
+        If Label.InvokeRequired Then
+            Label.Invoke(New SetLabel_Delegate(AddressOf SetLabel_ThreadSafe), Label, text)
+        Else
+            Label.Text = text
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The now-playing poll; a tick while the last poll still runs is skipped.
+    ''' </summary>
+    Private Sub Timer3_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer3.Tick
+        If Not BackgroundWorker4.IsBusy Then BackgroundWorker4.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>
+    ''' Shows what the last feed read gave, and keeps it for the pop-up.
+    ''' </summary>
+    Private Sub BackgroundWorker3_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
+        SetLabel_ThreadSafe(textBoxArtist, artist)
+        SetLabel_ThreadSafe(textBoxTitle, title)
+        message1 = title
+        message2 = artist
+    End Sub
+
+    Private Sub CreateNewForm()
+        Dim notification As New frmNotification(10000, message1, message2, Label3.Text)
+        notification.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Asks the artwork service for the track's image and returns the image's address; Nothing
+    ''' where it has none.
+    ''' </summary>
+    Public Function GetArtWork(ByVal artist As String, ByVal title As String, ByVal apiKey As String) As String
+        Dim answer As XDocument = XDocument.Load("http://ws.audioscrobbler.com/2.0/?method=track.getinfo&api_key=" & Uri.EscapeDataString(apiKey) &
+            "&artist=" & Uri.EscapeDataString(artist) & "&track=" & Uri.EscapeDataString(title))
+        Return answer...<image>.Select(Function(image) image.Value).LastOrDefault()
+    End Function
+
 End Class
