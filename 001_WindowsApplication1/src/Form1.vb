@@ -126,18 +126,30 @@ Public Class Form1
         For Each myProcess In Process.GetProcessesByName("Meltemi")
             Do
                 myProcess.CloseMainWindow()
-            Loop Until myProcess.WaitForExit(8000)
+            Loop Until WaitForExit(myProcess, 8000)
             myProcess.Close()
 
             My.Computer.FileSystem.CopyFile((Path.GetTempPath() & "\Logos.dll"), (Application.StartupPath & "\Logos\Logos.dll"), True)
             My.Computer.FileSystem.CopyFile((Path.GetTempPath() & "\db.ron"), (Application.StartupPath & "\Database\db.ron"), True)
             My.Computer.FileSystem.DeleteFile((Path.GetTempPath() & "\db.ron"))
             My.Computer.FileSystem.DeleteFile((Path.GetTempPath() & "\Logos.dll"))
-            Process.Start(Application.StartupPath + "\Meltemi.exe")
+            Process.Start(Path.Combine(Application.StartupPath, "Meltemi.exe"))
         Next myProcess
 
         Application.Exit()
     End Sub
+
+    ''' <summary>
+    ''' Process.WaitForExit(milliseconds) for a process that this one did not start: Mono answers
+    ''' that call at once, so this asks HasExited until the time is up.
+    ''' </summary>
+    Private Function WaitForExit(ByVal watched As Process, ByVal milliseconds As Integer) As Boolean
+        Dim waited As Stopwatch = Stopwatch.StartNew()
+        Do Until watched.HasExited OrElse waited.ElapsedMilliseconds >= milliseconds
+            Threading.Thread.Sleep(100)
+        Loop
+        Return watched.HasExited
+    End Function
 
     Private Function GetFileVersionInfo(ByVal filename As String) As Version
         Dim versionInfo = FileVersionInfo.GetVersionInfo(filename)
