@@ -51,9 +51,9 @@ Public Module Helpers
         Return every
     End Function
 
-    ''' <summary>The open window of the given title, if any.</summary>
+    ''' <summary>The open modal dialog of the given title, if any.</summary>
     Public Function Dialog(ByVal title As String) As Form
-        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = title)
+        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f.Text = title)
     End Function
 
 End Module

@@ -379,13 +379,13 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Shows what the last feed read gave, and keeps it for the pop-up.
+    ''' Keeps what the last feed read gave for the pop-up, then shows it.
     ''' </summary>
     Private Sub BackgroundWorker3_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
-        SetLabel_ThreadSafe(textBoxArtist, artist)
-        SetLabel_ThreadSafe(textBoxTitle, title)
         message1 = title
         message2 = artist
+        SetLabel_ThreadSafe(textBoxArtist, artist)
+        SetLabel_ThreadSafe(textBoxTitle, title)
     End Sub
 
     Private Sub CreateNewForm()

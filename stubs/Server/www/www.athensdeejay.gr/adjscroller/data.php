@@ -1,0 +1,1 @@
+<nowplaying><artist>Deejay Crew</artist><title>Party Time</title></nowplaying>

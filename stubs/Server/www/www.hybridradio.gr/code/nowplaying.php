@@ -1,0 +1,1 @@
+Hybrid Sound - Electric Dreams
