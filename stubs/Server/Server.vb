@@ -34,10 +34,10 @@ Module Server
     End Sub
 
     Private Function MakeCertificate() As X509Certificate2
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "stand-in-server-" & Process.GetCurrentProcess().Id)
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "stand-in-server-" & Process.GetCurrentProcess().Id & "-" & Environment.TickCount)
         Directory.CreateDirectory(dir)
         Dim hosts As String = String.Join(",", Directory.GetDirectories(folder).Select(Function(host) "DNS:" & Path.GetFileName(host)))
-        Run("openssl", "req -x509 -newkey rsa:2048 -nodes -days 30 -subj /CN=stand-in -keyout key.pem -out cert.pem -addext subjectAltName=" & hosts & " -addext basicConstraints=critical,CA:TRUE", dir)
+        Run("openssl", "req -x509 -newkey rsa:2048 -nodes -days 30 -subj /CN=stand-in-" & Path.GetFileName(dir) & " -keyout key.pem -out cert.pem -addext subjectAltName=" & hosts & " -addext basicConstraints=critical,CA:TRUE", dir)
         Run("openssl", "pkcs12 -export -inkey key.pem -in cert.pem -out cert.pfx -passout pass: -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1", dir)
         Run("cert-sync", "--quiet --user cert.pem", dir)
         Return New X509Certificate2(Path.Combine(dir, "cert.pfx"), "")
