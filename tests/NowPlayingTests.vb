@@ -10,11 +10,11 @@ Public Class NowPlayingTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>The newest pop-up, after two polls of the station: the second shows what the first read.</summary>
-    Private Function PopUpOf(ByVal station As String) As Global.WindowsApplication1.frmNotification
+    ''' <summary>The pop-up of the title, after two polls of the station: the second shows what the first read.</summary>
+    Private Function PopUpOf(ByVal station As String, ByVal title As String) As Global.WindowsApplication1.frmNotification
         Poll(station)
         Poll(station)
-        Dim popUp As Global.WindowsApplication1.frmNotification = Application.OpenForms.OfType(Of Global.WindowsApplication1.frmNotification)().Last()
+        Dim popUp As Global.WindowsApplication1.frmNotification = Application.OpenForms.OfType(Of Global.WindowsApplication1.frmNotification)().Single(Function(f) f.Controls("lblMessage1").Text = title)
         Assert.Equal(station, popUp.Label1.Text)
         Return popUp
     End Function
@@ -44,12 +44,12 @@ Public Class NowPlayingTests
 
     <Fact>
     Public Sub APopUpShowsTheTracksArtwork()
-        Assert.Equal(32, PopUpOf("ARION").PictureBox1.Image.Width)
+        Assert.Equal(32, PopUpOf("ARION", "SAMPLE TITLE").PictureBox1.Image.Width)
     End Sub
 
     <Fact>
     Public Sub APopUpWithoutArtworkFallsBackToTheLogo()
-        Assert.Equal(16, PopUpOf("ATHENS PARTY").PictureBox1.Image.Width)
+        Assert.Equal(16, PopUpOf("ATHENS PARTY", "CITY LIGHTS").PictureBox1.Image.Width)
     End Sub
 
 End Class
