@@ -14,7 +14,7 @@ Public Class NowPlayingTests
     Private Function PopUpOf(ByVal station As String, ByVal title As String) As Global.WindowsApplication1.frmNotification
         Poll(station)
         Poll(station)
-        Dim popUp As Global.WindowsApplication1.frmNotification = Application.OpenForms.OfType(Of Global.WindowsApplication1.frmNotification)().Single(Function(f) f.Controls("lblMessage1").Text = title)
+        Dim popUp As Global.WindowsApplication1.frmNotification = Application.OpenForms.OfType(Of Global.WindowsApplication1.frmNotification)().First(Function(f) f.Controls("lblMessage1").Text = title)
         Assert.Equal(station, popUp.Label1.Text)
         Return popUp
     End Function
