@@ -251,13 +251,12 @@ Partial Public Class Form1
     Private buttonToolTip1 As ToolTip
 
     ''' <summary>
-    ''' The text of an element of the language file that MySettings.xml names. Both files are read
-    ''' on every call, like the handlers in Form1.3.vb do.
+    ''' The language file that MySettings.xml names. Both files are read on every call, like the
+    ''' handlers in Form1.3.vb do, so a changed language shows at once.
     ''' </summary>
-    Private Function LanguageText(ByVal elementName As String) As String
+    Private Function LanguageFile() As XDocument
         Dim xSettings As XDocument = XDocument.Load(Application.StartupPath & "\MySettings.xml")
-        Dim xLang As XDocument = XDocument.Load(Application.StartupPath & "\Languages\" & xSettings.Descendants("Language").Value & ".xml")
-        Return xLang.Descendants(elementName).Value
+        Return XDocument.Load(Application.StartupPath & "\Languages\" & xSettings.Descendants("Language").Value & ".xml")
     End Function
 
     ''' <summary>
@@ -266,9 +265,10 @@ Partial Public Class Form1
     ''' deletes leaves the table at once.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim xLang As XDocument = LanguageFile()
         dtPeople = New DataTable()
         For Each column As String In {"Station", "Genre", "City", "Country", "Logo", "URL"}
-            dtPeople.Columns.Add(LanguageText(column))
+            dtPeople.Columns.Add(xLang.Descendants(column).Value)
         Next
         For Each ron As String In {"db.ron", "userdb.ron"}
             For Each line As String In File.ReadAllLines(Application.StartupPath & "\Database\" & ron)
@@ -288,14 +288,15 @@ Partial Public Class Form1
     ''' The hints stay up until a hover over their control disposes them.
     ''' </summary>
     Private Sub Form1_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Dim xLang As XDocument = LanguageFile()
         buttonToolTip = New ToolTip() With {.IsBalloon = True}
-        buttonToolTip.Show(LanguageText("Search"), KryptonCheckButton8)
+        buttonToolTip.Show(xLang.Descendants("Search").Value, KryptonCheckButton8)
         buttonToolTip1 = New ToolTip() With {.IsBalloon = True}
-        buttonToolTip1.Show(LanguageText("Hint"), PictureBox6)
+        buttonToolTip1.Show(xLang.Descendants("Hint").Value, PictureBox6)
     End Sub
 
     Private Sub CountDB()
-        Label10.Text = LanguageText("Stations") & " " & dtPeople.Rows.Count
+        Label10.Text = LanguageFile().Descendants("Stations").Value & " " & dtPeople.Rows.Count
     End Sub
 
     ''' <summary>
@@ -344,23 +345,23 @@ Partial Public Class Form1
         If strm = 0 Then
             strm = Bass.BASS_StreamCreateURL(My.Settings.CurrentURL, 0, BASSFlag.BASS_DEFAULT, Nothing, IntPtr.Zero)
             If strm = 0 Then
-                SetLabel_ThreadSafe(TStatuslb1, LanguageText("StreamError") & " " & CInt(Bass.BASS_ErrorGetCode()))
+                SetLabel_ThreadSafe(TStatuslb1, LanguageFile().Descendants("StreamError").Value & " " & CInt(Bass.BASS_ErrorGetCode()))
                 Exit Sub
             End If
         ElseIf Bass.BASS_ChannelIsActive(strm) = BASSActive.BASS_ACTIVE_PLAYING Then
             Bass.BASS_ChannelPause(strm)
-            SetLabel_ThreadSafe(TStatuslb1, LanguageText("Paused"))
+            SetLabel_ThreadSafe(TStatuslb1, LanguageFile().Descendants("Paused").Value)
             Exit Sub
         End If
         Bass.BASS_ChannelPlay(strm, False)
-        SetLabel_ThreadSafe(TStatuslb1, LanguageText("Playing"))
+        SetLabel_ThreadSafe(TStatuslb1, LanguageFile().Descendants("Playing").Value)
     End Sub
 
     Private Sub KryptonCheckButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KryptonCheckButton4.Click
         Bass.BASS_ChannelStop(strm)
         Bass.BASS_StreamFree(strm)
         strm = 0
-        SetLabel_ThreadSafe(TStatuslb1, LanguageText("Stopped"))
+        SetLabel_ThreadSafe(TStatuslb1, LanguageFile().Descendants("Stopped").Value)
     End Sub
 
     Public Sub SetLabel_ThreadSafe(ByVal Label As System.Windows.Forms.Label, ByVal text As String)
