@@ -52,4 +52,19 @@ Public Class NowPlayingTests
         Assert.Equal(16, PopUpOf("ATHENS PARTY", "CITY LIGHTS").PictureBox1.Image.Width)
     End Sub
 
+    <Fact>
+    Public Sub APopUpWithoutArtworkShowsTheStationsLogoFile()
+        Dim logo As String = Path.Combine(Application.StartupPath, "Logos", "athensparty.jpg")
+        Directory.CreateDirectory(Path.GetDirectoryName(logo))
+        Using image As New Bitmap(24, 24)
+            image.Save(logo, Imaging.ImageFormat.Jpeg)
+        End Using
+        Try
+            Settings.CurrentLogo = "athensparty"
+            Assert.Equal(24, PopUpOf("ATHENS PARTY", "CITY LIGHTS").PictureBox1.Image.Width)
+        Finally
+            File.Delete(logo)
+        End Try
+    End Sub
+
 End Class

@@ -70,7 +70,7 @@ Public Class frmNotification
                     Dim bm2 As New Bitmap(im)
                     PictureBox1.Image = bm2
                 Catch
-                    Dim bm As New Bitmap(Application.StartupPath & "\Logos\" & My.Settings.CurrentLogo & ".jpg")
+                    Dim bm As New Bitmap(IO.Path.Combine(Application.StartupPath, "Logos", My.Settings.CurrentLogo & ".jpg"))
                     PictureBox1.Image = bm
                 End Try
             Catch ex2 As Exception
