@@ -100,7 +100,9 @@ Public MustInherit Class PlayerTest
         Pump(Function() Player.Visible)
     End Sub
 
+    ''' <summary>Stops what plays, as the program's end would, so that its stream does not hold a connection of the next test.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        Raise(Player.KryptonCheckButton4, "OnClick", EventArgs.Empty)
         For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
             open.Close()
         Next

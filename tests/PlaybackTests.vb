@@ -43,6 +43,16 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
+    Public Sub ADoubleClickOnAListedStationPlaysItAndThePollFollowsItsFeed()
+        Dim arion As DataGridViewRow = Player.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(0).Value = "ARION")
+        Raise(Player.DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, arion.Index))
+        Assert.True(Pump(Function() Player.TStatuslb1.Text = "Playing"))
+        Assert.Equal("ARION", Player.Label3.Text)
+        Assert.Equal(Stream, Settings.CurrentURL)
+        Assert.True(Pump(Function() Player.textBoxArtist.Text = "SAMPLE ARTIST" AndAlso Player.textBoxTitle.Text = "SAMPLE TITLE"))
+    End Sub
+
+    <Fact>
     Public Sub AnAddressOfAnotherKindIsWarnedAboutAndAskedAgain()
         Assert.Equal({"Meltemi", "Attention", "Meltemi"}, InstantPlayback("ftp://www.arionradio.com/stream", ""))
         Assert.Equal(0, Player.strm)

@@ -325,6 +325,29 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Makes the station of the row the current one and plays it, as instant playback does for a
+    ''' typed address.
+    ''' </summary>
+    Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
+        KryptonCheckButton4_Click(sender, e)
+        Dim cells As DataGridViewCellCollection = DataGridView1.Rows(e.RowIndex).Cells
+        My.Settings.CurrentName = cells(0).Value
+        My.Settings.CurrentGenre = cells(1).Value
+        My.Settings.CurrentCity = cells(2).Value
+        My.Settings.CurrentCountry = cells(3).Value
+        My.Settings.CurrentLogo = cells(4).Value
+        My.Settings.CurrentURL = cells(5).Value
+        Label3.Text = My.Settings.CurrentName
+        textBoxArtist.Text = "-"
+        textBoxTitle.Text = "-"
+        Try
+            BackgroundWorker6.RunWorkerAsync()
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Opens the search box, or closes it and shows every station again. Label9_Click calls this
     ''' before it flips Checked, so the box's own visibility tells which.
     ''' </summary>
