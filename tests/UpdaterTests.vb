@@ -30,8 +30,9 @@ Public Class UpdaterTests
         Return made
     End Function
 
-    Private Function Start(ByVal program As String, ByVal file As String) As Process
-        Dim info As New ProcessStartInfo(program, """" & Path.Combine(Folder, file) & """") With {.UseShellExecute = False, .WorkingDirectory = Folder}
+    ''' <summary>Runs a shell command in the folder, through the stand-in server.</summary>
+    Private Function Start(ByVal command As String) As Process
+        Dim info As New ProcessStartInfo("sh", "-c """ & command & """") With {.UseShellExecute = False, .WorkingDirectory = Folder}
         info.EnvironmentVariables("MONO_IOMAP") = "all"
         info.EnvironmentVariables("Temp") = TempFolder
         info.EnvironmentVariables("TMPDIR") = TempFolder
@@ -52,34 +53,44 @@ Public Class UpdaterTests
         Return ids
     End Function
 
-    ''' <summary>Starts the stand-in, the player and, once the player runs, the updater.</summary>
-    Private Function RunUpdater(ByRef player As Process) As Process
+    ''' <summary>
+    ''' Starts the stand-in, count players and, once they run, the updater. A player that ignores the
+    ''' close request runs with SIGTERM ignored, the signal that Mono's CloseMainWindow sends.
+    ''' </summary>
+    Private Function RunUpdater(ByVal players As List(Of Process), Optional ByVal count As Integer = 1, Optional ByVal ignoringClose As Boolean = False) As Process
         Started.Add(StartServer(Served, 18081))
-        player = Start(Path.Combine(Folder, "Meltemi"), "Meltemi.exe")
+        For n As Integer = 1 To count
+            players.Add(Start(If(ignoringClose, "trap '' TERM; ", "") & "exec " & Path.Combine(Folder, "Meltemi") & " " & Path.Combine(Folder, "Meltemi.exe")))
+        Next
         Threading.Thread.Sleep(3000)
-        Return Start("mono", "WindowsApplication1.exe")
+        Return Start("exec mono " & Path.Combine(Folder, "WindowsApplication1.exe"))
     End Function
 
-    <Fact>
-    Public Sub TheUpdaterInstallsTheServedFilesAndStartsThePlayerAgain()
+    ''' <summary>With one player, none, two, or one that ignores the request to close.</summary>
+    <Theory>
+    <InlineData(1, False)>
+    <InlineData(0, False)>
+    <InlineData(2, False)>
+    <InlineData(1, True)>
+    Public Sub TheUpdaterInstallsTheServedFilesAndStartsThePlayerAgain(ByVal count As Integer, ByVal ignoringClose As Boolean)
         IO.File.WriteAllText(Path.Combine(ServedFiles, "db.ron"), "NEW STATION,Pop,Athens,Greece,new,http://new.example/stream" & vbCrLf)
-        Dim player As Process = Nothing
-        Dim updater As Process = RunUpdater(player)
+        Dim players As New List(Of Process)
+        Dim updater As Process = RunUpdater(players, count, ignoringClose)
         Assert.True(updater.WaitForExit(60000))
-        Assert.True(player.HasExited)
+        Assert.True(players.All(Function(player) player.HasExited))
         Assert.Equal(IO.File.ReadAllBytes(Path.Combine(ServedFiles, "db.ron")), IO.File.ReadAllBytes(Path.Combine(Folder, "Database", "db.ron")))
         Assert.Equal(IO.File.ReadAllBytes(Path.Combine(ServedFiles, "Logos.dll")), IO.File.ReadAllBytes(Path.Combine(Folder, "Logos", "Logos.dll")))
         Assert.Empty(Directory.GetFiles(TempFolder, "*.*").Where(Function(f) f.EndsWith(".ron") OrElse f.EndsWith(".dll")))
-        Assert.True(Pump(Function() Running("Meltemi.exe").Any(Function(id) id <> player.Id), 20))
+        Assert.Equal(count > 0, Pump(Function() Running("Meltemi.exe").Except(players.Select(Function(player) player.Id)).Any(), 5))
     End Sub
 
     <Fact>
     Public Sub AFailedDownloadEndsTheDownloadsAndLeavesTheWindowOpen()
         Dim database As Byte() = IO.File.ReadAllBytes(Path.Combine(Folder, "Database", "db.ron"))
-        Dim player As Process = Nothing
-        Dim updater As Process = RunUpdater(player)
+        Dim players As New List(Of Process)
+        Dim updater As Process = RunUpdater(players)
         Assert.False(updater.WaitForExit(10000))
-        Assert.False(player.HasExited)
+        Assert.False(players.Single().HasExited)
         Assert.Equal(database, IO.File.ReadAllBytes(Path.Combine(Folder, "Database", "db.ron")))
         Assert.False(IO.File.Exists(Path.Combine(TempFolder, "Logos.dll")))
     End Sub

@@ -19,7 +19,7 @@ Public Class Form1
 #End Region
 
     Private Sub Form1_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        File.Delete(Application.StartupPath + "\Logos.dll")
+        File.Delete(Path.GetTempPath() & "\Logos.dll")
     End Sub
 #Region "Private Methods"
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -63,6 +63,8 @@ Public Class Form1
         Dim reader2 As New StreamReader(response2.GetResponseStream())
 
         Dim le = reader2.ReadToEnd()
+        reader2.Close()
+        response2.Close()
         Label4.Text = le
         'Finds your version
         Label3.Text = GetFileVersionInfo((Application.StartupPath + "\Logos\Logos.dll")).ToString()
@@ -98,6 +100,7 @@ Public Class Form1
         If e.Error IsNot Nothing Then
             client.CancelAsync()
             client.Dispose()
+            Label7.Text = e.Error.Message
 
             Return
         End If
@@ -123,18 +126,21 @@ Public Class Form1
 #Region "Public Methods"
     Private Sub KillMeltemi()
 
-        For Each myProcess In Process.GetProcessesByName("Meltemi")
-            Do
-                myProcess.CloseMainWindow()
-            Loop Until WaitForExit(myProcess, 8000)
+        Dim players() As Process = Process.GetProcessesByName("Meltemi")
+        For Each myProcess In players
+            myProcess.CloseMainWindow()
+            If Not WaitForExit(myProcess, 8000) Then
+                myProcess.Kill()
+                WaitForExit(myProcess, 8000)
+            End If
             myProcess.Close()
-
-            My.Computer.FileSystem.CopyFile((Path.GetTempPath() & "\Logos.dll"), (Application.StartupPath & "\Logos\Logos.dll"), True)
-            My.Computer.FileSystem.CopyFile((Path.GetTempPath() & "\db.ron"), (Application.StartupPath & "\Database\db.ron"), True)
-            My.Computer.FileSystem.DeleteFile((Path.GetTempPath() & "\db.ron"))
-            My.Computer.FileSystem.DeleteFile((Path.GetTempPath() & "\Logos.dll"))
-            Process.Start(Path.Combine(Application.StartupPath, "Meltemi.exe"))
         Next myProcess
+
+        My.Computer.FileSystem.CopyFile((Path.GetTempPath() & "\Logos.dll"), (Application.StartupPath & "\Logos\Logos.dll"), True)
+        My.Computer.FileSystem.CopyFile((Path.GetTempPath() & "\db.ron"), (Application.StartupPath & "\Database\db.ron"), True)
+        My.Computer.FileSystem.DeleteFile((Path.GetTempPath() & "\db.ron"))
+        My.Computer.FileSystem.DeleteFile((Path.GetTempPath() & "\Logos.dll"))
+        If players.Length > 0 Then Process.Start(Path.Combine(Application.StartupPath, "Meltemi.exe"))
 
         Application.Exit()
     End Sub
