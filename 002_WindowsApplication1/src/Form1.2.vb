@@ -864,15 +864,17 @@ Partial Public Class Form1
             ' worker that long before the Catch returns "-".
             XMLRequest = CType(WebRequest.Create(linkurl), HttpWebRequest)
             XMLResponse = CType(XMLRequest.GetResponse, HttpWebResponse)
-            responseStream = XMLResponse.GetResponseStream
-            reader = New StreamReader(responseStream)
-            HTMLSource = reader.ReadToEnd
+            Using XMLResponse
+                responseStream = XMLResponse.GetResponseStream
+                reader = New StreamReader(responseStream)
+                HTMLSource = reader.ReadToEnd
 
-            ' These are reached only when the read succeeds. The parsing below works on the string
-            ' already in memory.
-            reader.Close()
-            responseStream.Close()
-            XMLResponse.Close()
+                ' These are reached only when the read succeeds; when it fails, Using still closes
+                ' the response. The parsing below works on the string already in memory.
+                reader.Close()
+                responseStream.Close()
+                XMLResponse.Close()
+            End Using
 
             ' IndexOf finds the first occurrence, so the first "Song title" in the feed wins.
             ' Adding 12 skips the 10-character label plus the two characters after it. Example:
@@ -951,13 +953,15 @@ Partial Public Class Form1
 
             XMLRequest = CType(WebRequest.Create(linkurl), HttpWebRequest)
             XMLResponse = CType(XMLRequest.GetResponse, HttpWebResponse)
-            responseStream = XMLResponse.GetResponseStream
-            reader = New StreamReader(responseStream)
-            HTMLSource = reader.ReadToEnd
+            Using XMLResponse
+                responseStream = XMLResponse.GetResponseStream
+                reader = New StreamReader(responseStream)
+                HTMLSource = reader.ReadToEnd
 
-            reader.Close()
-            responseStream.Close()
-            XMLResponse.Close()
+                reader.Close()
+                responseStream.Close()
+                XMLResponse.Close()
+            End Using
 
             ' The title offsets are the same as GetNameArion: label position + 12 to "Artist name"
             ' - 8. Example: 100 and 140 give a start of 112 and a length of 20.
@@ -1021,13 +1025,15 @@ Partial Public Class Form1
 
             XMLRequest = CType(WebRequest.Create(linkurl), HttpWebRequest)
             XMLResponse = CType(XMLRequest.GetResponse, HttpWebResponse)
-            responseStream = XMLResponse.GetResponseStream
-            reader = New StreamReader(responseStream)
-            HTMLSource = reader.ReadToEnd
+            Using XMLResponse
+                responseStream = XMLResponse.GetResponseStream
+                reader = New StreamReader(responseStream)
+                HTMLSource = reader.ReadToEnd
 
-            reader.Close()
-            responseStream.Close()
-            XMLResponse.Close()
+                reader.Close()
+                responseStream.Close()
+                XMLResponse.Close()
+            End Using
 
             ' Here start marks the artist: the label position + 10. Example: "songName" at 50
             ' gives 60.

@@ -104,7 +104,9 @@ Public Class frmNotification
 
         ' Start the timer
         lifeTimer.Start()
-        Me.BackgroundImage = New System.Drawing.Bitmap(My.Resources.notbg)
+        Using notbg As Bitmap = My.Resources.notbg
+            Me.BackgroundImage = New System.Drawing.Bitmap(notbg)
+        End Using
     End Sub
 
     Private Sub NotificationForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
@@ -135,6 +137,15 @@ Public Class frmNotification
 
         ' Remove the form from the list
         openForms.Remove(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Neither the form nor its picture box disposes the bitmaps it shows.
+    ''' </summary>
+    Private Sub NotificationForm_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
+        If im IsNot Nothing Then im.Dispose()
     End Sub
 
     Private Sub lifeTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lifeTimer.Tick
