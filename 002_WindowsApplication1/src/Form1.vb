@@ -252,7 +252,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' The language file that MySettings.xml names. Both files are read on every call, like the
-    ''' handlers in Form1.3.vb do, so a changed language shows at once.
+    ''' button handlers in Form1.Buttons.vb do, so a changed language shows at once.
     ''' </summary>
     Private Function LanguageFile() As XDocument
         Dim xSettings As XDocument = XDocument.Load(Application.StartupPath & "\MySettings.xml")
