@@ -18,7 +18,7 @@ Partial Public Class Form1
         Dim editrec As XNamespace = XNamespace.Get("")
         Dim language As XName = editrec + "Language"
         Dim elementName As XName = editrec + "EditRecord"
-        Dim Language1 As XName = editrec + "Station"
+        Dim stationColumn As XName = editrec + "Station"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         ' VB's Value on a sequence returns the text of the first matching element, or Nothing when
@@ -33,29 +33,29 @@ Partial Public Class Form1
         ' address still passes.
         If newcity <> "" And newcountry <> "" And newgenre <> "" And newlogo <> "" And newname <> "" Then
 
-            Dim count6 As Integer = 0
-            Dim file6 As String = Application.StartupPath & "\Database\userdb.ron"
-            Dim reader6 As StreamReader = New StreamReader(file6)
-            Dim linefound6 As Boolean = False
-            Dim x6 As String
+            Dim lineIndex As Integer = 0
+            Dim userDbFile As String = Application.StartupPath & "\Database\userdb.ron"
+            Dim reader As StreamReader = New StreamReader(userDbFile)
+            Dim lineFound As Boolean = False
+            Dim lineStation As String
             Do
-                x6 = reader6.ReadLine()
-                If x6 Is Nothing Then Exit Do
+                lineStation = reader.ReadLine()
+                If lineStation Is Nothing Then Exit Do
                 ' Keeps only the text before the first comma, which is compared with
                 ' StationToDelete. Every line needs a comma: IndexOf returns -1 otherwise and
                 ' Substring(0, -1) throws ArgumentOutOfRangeException.
-                x6 = x6.Substring(0, x6.IndexOf(","))
-                If x6 = StationToDelete Then
-                    linefound6 = True
+                lineStation = lineStation.Substring(0, lineStation.IndexOf(","))
+                If lineStation = StationToDelete Then
+                    lineFound = True
                     Exit Do
                 End If
-                ' count6 is the zero-based line number of the match; a station on the third line
-                ' gives count6 = 2.
-                count6 = count6 + 1
-            Loop While x6 IsNot Nothing
-            reader6.Close()
+                ' lineIndex is the zero-based line number of the match; a station on the third line
+                ' gives lineIndex = 2.
+                lineIndex = lineIndex + 1
+            Loop While lineStation IsNot Nothing
+            reader.Close()
 
-            If linefound6 = True Then
+            If lineFound = True Then
                 'here wen need to find the nb of the line we want to remove..
                 Dim index As Integer = 0
                 Dim index2 As Integer = 0
@@ -63,7 +63,7 @@ Partial Public Class Form1
                     ' The column is looked up by the Station text of the current language file, so
                     ' the table's column names must match the active language or DataRow.Item
                     ' throws ArgumentException.
-                    If dr.Item(xLang.Descendants(Language1).Value).ToString = StationToDelete Then
+                    If dr.Item(xLang.Descendants(stationColumn).Value).ToString = StationToDelete Then
                         ' A later matching row overwrites index2, so with duplicate names the last
                         ' row wins.
                         index2 = index
@@ -72,11 +72,11 @@ Partial Public Class Form1
                 Next
 
 
-                ' The file line is removed before the edited record is appended, so count6 still
+                ' The file line is removed before the edited record is appended, so lineIndex still
                 ' points at the old line; reversing the order would remove the wrong line. With
                 ' the append below, the edited station moves to the end of both the file and the
                 ' grid.
-                RemoveAtLine((file6), count6)
+                RemoveAtLine(userDbFile, lineIndex)
                 dtPeople.Rows(index2).Delete()
             End If
 
@@ -188,61 +188,61 @@ again:
     Private Sub KryptonDropButton1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonDropButton1.MouseHover
         Dim favorites As XNamespace = XNamespace.Get("")
         Dim language As XName = favorites + "Language"
-        Dim Τooltip As XName = favorites + "Favorites"
+        Dim elementName As XName = favorites + "Favorites"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         Dim language2 As String = xSettings.Descendants(language).Value
         Dim myfile As String = Application.StartupPath & "\Languages\" & language2 & ".xml"
         Dim xLang As XDocument = XDocument.Load(myfile)
-        ToolTip1.SetToolTip(KryptonDropButton1, xLang.Descendants(Τooltip).Value)
+        ToolTip1.SetToolTip(KryptonDropButton1, xLang.Descendants(elementName).Value)
     End Sub
 
     Private Sub KryptonDropButton2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonDropButton2.MouseHover
         Dim history As XNamespace = XNamespace.Get("")
         Dim language As XName = history + "Language"
-        Dim Τooltip As XName = history + "History"
+        Dim elementName As XName = history + "History"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         Dim language2 As String = xSettings.Descendants(language).Value
         Dim myfile As String = Application.StartupPath & "\Languages\" & language2 & ".xml"
         Dim xLang As XDocument = XDocument.Load(myfile)
-        ToolTip1.SetToolTip(KryptonDropButton2, xLang.Descendants(Τooltip).Value)
+        ToolTip1.SetToolTip(KryptonDropButton2, xLang.Descendants(elementName).Value)
     End Sub
 
     Private Sub KryptonCheckButton5_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton5.MouseHover
         Dim Play As XNamespace = XNamespace.Get("")
         Dim language As XName = Play + "Language"
-        Dim Τooltip As XName = Play + "PlayPause"
+        Dim elementName As XName = Play + "PlayPause"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         Dim language2 As String = xSettings.Descendants(language).Value
         Dim myfile As String = Application.StartupPath & "\Languages\" & language2 & ".xml"
         Dim xLang As XDocument = XDocument.Load(myfile)
-        ToolTip1.SetToolTip(KryptonCheckButton5, xLang.Descendants(Τooltip).Value)
+        ToolTip1.SetToolTip(KryptonCheckButton5, xLang.Descendants(elementName).Value)
     End Sub
 
     Private Sub KryptonCheckButton4_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton4.MouseHover
         Dim stop1 As XNamespace = XNamespace.Get("")
         Dim language As XName = stop1 + "Language"
-        Dim Τooltip As XName = stop1 + "Stop"
+        Dim elementName As XName = stop1 + "Stop"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         Dim language2 As String = xSettings.Descendants(language).Value
         Dim myfile As String = Application.StartupPath & "\Languages\" & language2 & ".xml"
         Dim xLang As XDocument = XDocument.Load(myfile)
-        ToolTip1.SetToolTip(KryptonCheckButton4, xLang.Descendants(Τooltip).Value)
+        ToolTip1.SetToolTip(KryptonCheckButton4, xLang.Descendants(elementName).Value)
     End Sub
 
     Private Sub KryptonCheckButton3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton3.MouseHover
         Dim recording As XNamespace = XNamespace.Get("")
         Dim language As XName = recording + "Language"
-        Dim Τooltip As XName = recording + "Recording"
+        Dim elementName As XName = recording + "Recording"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         Dim language2 As String = xSettings.Descendants(language).Value
         Dim myfile As String = Application.StartupPath & "\Languages\" & language2 & ".xml"
         Dim xLang As XDocument = XDocument.Load(myfile)
-        ToolTip1.SetToolTip(KryptonCheckButton3, xLang.Descendants(Τooltip).Value)
+        ToolTip1.SetToolTip(KryptonCheckButton3, xLang.Descendants(elementName).Value)
     End Sub
 
     Private Sub KryptonCheckButton1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton1.MouseHover
@@ -252,65 +252,65 @@ again:
     End Sub
 
     Private Sub KryptonCheckButton2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton2.MouseHover
-        Dim stop1 As XNamespace = XNamespace.Get("")
-        Dim language As XName = stop1 + "Language"
-        Dim Τooltip As XName = stop1 + "Visualizations"
+        Dim visualizations As XNamespace = XNamespace.Get("")
+        Dim language As XName = visualizations + "Language"
+        Dim elementName As XName = visualizations + "Visualizations"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         Dim language2 As String = xSettings.Descendants(language).Value
         Dim myfile As String = Application.StartupPath & "\Languages\" & language2 & ".xml"
         Dim xLang As XDocument = XDocument.Load(myfile)
-        ToolTip1.SetToolTip(KryptonCheckButton2, xLang.Descendants(Τooltip).Value)
+        ToolTip1.SetToolTip(KryptonCheckButton2, xLang.Descendants(elementName).Value)
     End Sub
 
     Private Sub KryptonCheckButton7_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton7.MouseHover
         Dim mute As XNamespace = XNamespace.Get("")
         Dim language As XName = mute + "Language"
-        Dim Τooltip As XName = mute + "Mute"
+        Dim elementName As XName = mute + "Mute"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         Dim language2 As String = xSettings.Descendants(language).Value
         Dim myfile As String = Application.StartupPath & "\Languages\" & language2 & ".xml"
         Dim xLang As XDocument = XDocument.Load(myfile)
-        ToolTip1.SetToolTip(KryptonCheckButton7, xLang.Descendants(Τooltip).Value)
+        ToolTip1.SetToolTip(KryptonCheckButton7, xLang.Descendants(elementName).Value)
     End Sub
 
     Private Sub KryptonCheckButton8_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton8.MouseHover
 
         Dim search As XNamespace = XNamespace.Get("")
         Dim language As XName = search + "Language"
-        Dim Τooltip As XName = search + "Search"
+        Dim elementName As XName = search + "Search"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         Dim language2 As String = xSettings.Descendants(language).Value
         Dim myfile As String = Application.StartupPath & "\Languages\" & language2 & ".xml"
         Dim xLang As XDocument = XDocument.Load(myfile)
-        ToolTip1.SetToolTip(KryptonCheckButton8, xLang.Descendants(Τooltip).Value)
+        ToolTip1.SetToolTip(KryptonCheckButton8, xLang.Descendants(elementName).Value)
 
     End Sub
 
     Private Sub KryptonCheckButton9_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton9.MouseHover
-        Dim startRecording As XNamespace = XNamespace.Get("")
-        Dim language As XName = startRecording + "Language"
-        Dim Τooltip As XName = startRecording + "InstantPlayback"
+        Dim instantPlayback As XNamespace = XNamespace.Get("")
+        Dim language As XName = instantPlayback + "Language"
+        Dim elementName As XName = instantPlayback + "InstantPlayback"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         Dim language2 As String = xSettings.Descendants(language).Value
         Dim myfile As String = Application.StartupPath & "\Languages\" & language2 & ".xml"
         Dim xLang As XDocument = XDocument.Load(myfile)
-        ToolTip1.SetToolTip(KryptonCheckButton9, xLang.Descendants(Τooltip).Value)
+        ToolTip1.SetToolTip(KryptonCheckButton9, xLang.Descendants(elementName).Value)
     End Sub
 
     Private Sub KryptonCheckButton6_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles KryptonCheckButton6.MouseHover
         Dim options As XNamespace = XNamespace.Get("")
         Dim language As XName = options + "Language"
-        Dim Τooltip As XName = options + "Options"
+        Dim elementName As XName = options + "Options"
         Dim settingsfile As String = Application.StartupPath & "\MySettings.xml"
         Dim xSettings As XDocument = XDocument.Load(settingsfile)
         Dim language2 As String = xSettings.Descendants(language).Value
         Dim myfile As String = Application.StartupPath & "\Languages\" & language2 & ".xml"
         Dim xLang As XDocument = XDocument.Load(myfile)
-        ToolTip1.SetToolTip(KryptonCheckButton6, xLang.Descendants(Τooltip).Value)
+        ToolTip1.SetToolTip(KryptonCheckButton6, xLang.Descendants(elementName).Value)
     End Sub
 
     Private Sub PictureBox17_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox17.MouseHover
