@@ -11,7 +11,7 @@ Partial Public Class Form1
     ''' CreateNewForm is marshalled to the UI thread; every other form access here happens on the
     ''' worker thread.
     ''' </summary>
-    Private Sub BackgroundWorker4_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker4.DoWork 'new for move window
+    Private Sub BackgroundWorker4_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker4.DoWork
 
         ' Stays empty unless a branch matches. Each branch overwrites it before use.
         Dim scrolltext As String = String.Empty
@@ -29,7 +29,7 @@ Partial Public Class Form1
             ' This feed layout ends the artist before "URL", so it needs GetNameArion.
             ' GetNameArion2 looks for a different end marker. The same holds for the other
             ' branches calling GetNameArion.
-            namelists = GetNameArion(linkurl)     'new function
+            namelists = GetNameArion(linkurl)
 
 
             ' Index 1 is the title, because the parsers add the artist first and the title second.
@@ -75,7 +75,7 @@ Partial Public Class Form1
 
                 Dim linkurl = "http://www.arionradio.com/whatson/arion2/NowOnAir.xml"
                 scrolltext = textBoxTitle.Text
-                namelists = GetNameArion(linkurl)     'new function
+                namelists = GetNameArion(linkurl)
 
 
                 If scrolltext <> namelists(1) Then
@@ -105,7 +105,7 @@ Partial Public Class Form1
 
                     Dim linkurl = "http://www.arionradio.com/whatson/arionlaikos/NowOnAir.xml"
                     scrolltext = textBoxTitle.Text
-                    namelists = GetNameArion(linkurl)     'new function
+                    namelists = GetNameArion(linkurl)
 
 
                     If scrolltext <> namelists(1) Then
@@ -138,7 +138,7 @@ Partial Public Class Form1
                         ' From here on most branches use GetNameArion2, whose artist field ends 12
                         ' characters before the first "ist>". Check which parser fits a feed
                         ' before copying a branch.
-                        namelists = GetNameArion2(linkurl)     'new function
+                        namelists = GetNameArion2(linkurl)
 
 
                         If scrolltext <> namelists(1) Then
@@ -168,7 +168,7 @@ Partial Public Class Form1
 
                             Dim linkurl = "http://www.arionradio.com/whatson/athenspartyrnb/NowOnAir.xml"
                             scrolltext = textBoxTitle.Text
-                            namelists = GetNameArion2(linkurl)     'new function
+                            namelists = GetNameArion2(linkurl)
 
 
                             If scrolltext <> namelists(1) Then
@@ -198,7 +198,7 @@ Partial Public Class Form1
 
                                 Dim linkurl = "http://www.radiogold.gr/NowOnAir.xml"
                                 scrolltext = textBoxTitle.Text
-                                namelists = GetNameArion2(linkurl)     'new function
+                                namelists = GetNameArion2(linkurl)
 
 
                                 If scrolltext <> namelists(1) Then
@@ -228,7 +228,7 @@ Partial Public Class Form1
 
                                     Dim linkurl = "http://www.arionradio.com/whatson/arionchristmas/NowOnAir.xml"
                                     scrolltext = textBoxTitle.Text
-                                    namelists = GetNameArion(linkurl)     'new function
+                                    namelists = GetNameArion(linkurl)
 
 
                                     If scrolltext <> namelists(1) Then
@@ -258,7 +258,7 @@ Partial Public Class Form1
 
                                         Dim linkurl = "http://www.arionradio.com/whatson/velvetfm/NowOnAir.xml"
                                         scrolltext = textBoxTitle.Text
-                                        namelists = GetNameArion2(linkurl)     'new function
+                                        namelists = GetNameArion2(linkurl)
 
 
                                         If scrolltext <> namelists(1) Then
@@ -288,7 +288,7 @@ Partial Public Class Form1
 
                                             Dim linkurl = "http://www.akous.gr/whatson/akouspalko/NowOnAir.xml"
                                             scrolltext = textBoxTitle.Text
-                                            namelists = GetNameArion2(linkurl)     'new function
+                                            namelists = GetNameArion2(linkurl)
 
 
                                             If scrolltext <> namelists(1) Then
@@ -318,7 +318,7 @@ Partial Public Class Form1
 
                                                 Dim linkurl = "http://www.akous.gr/whatson/akousgazi/NowOnAir.xml"
                                                 scrolltext = textBoxTitle.Text
-                                                namelists = GetNameArion2(linkurl)     'new function
+                                                namelists = GetNameArion2(linkurl)
 
 
                                                 If scrolltext <> namelists(1) Then
@@ -348,7 +348,7 @@ Partial Public Class Form1
 
                                                     Dim linkurl = "http://www.akous.gr/whatson/akousbreeze/NowOnAir.xml"
                                                     scrolltext = textBoxTitle.Text
-                                                    namelists = GetNameArion2(linkurl)     'new function
+                                                    namelists = GetNameArion2(linkurl)
 
 
                                                     If scrolltext <> namelists(1) Then
@@ -378,7 +378,7 @@ Partial Public Class Form1
 
                                                         Dim linkurl = "http://www.akous.gr/whatson/akousdeluxe/NowOnAir.xml"
                                                         scrolltext = textBoxTitle.Text
-                                                        namelists = GetNameArion2(linkurl)     'new function
+                                                        namelists = GetNameArion2(linkurl)
 
 
                                                         If scrolltext <> namelists(1) Then
@@ -408,7 +408,7 @@ Partial Public Class Form1
 
                                                             Dim linkurl = "http://www.akous.gr/whatson/akous80s/NowOnAir.xml"
                                                             scrolltext = textBoxTitle.Text
-                                                            namelists = GetNameArion2(linkurl)     'new function
+                                                            namelists = GetNameArion2(linkurl)
 
 
                                                             If scrolltext <> namelists(1) Then
@@ -438,7 +438,7 @@ Partial Public Class Form1
 
                                                                 Dim linkurl = "http://www.akous.gr/whatson/akousstage/NowOnAir.xml"
                                                                 scrolltext = textBoxTitle.Text
-                                                                namelists = GetNameArion2(linkurl)     'new function
+                                                                namelists = GetNameArion2(linkurl)
 
 
                                                                 If scrolltext <> namelists(1) Then
@@ -468,7 +468,7 @@ Partial Public Class Form1
 
                                                                     Dim linkurl = "http://www.akous.gr/whatson/akousinlove/NowOnAir.xml"
                                                                     scrolltext = textBoxTitle.Text
-                                                                    namelists = GetNameArion2(linkurl)     'new function
+                                                                    namelists = GetNameArion2(linkurl)
 
 
                                                                     If scrolltext <> namelists(1) Then
@@ -498,7 +498,7 @@ Partial Public Class Form1
 
                                                                         Dim linkurl = "http://www.akous.gr/whatson/akousmusices/NowOnAir.xml"
                                                                         scrolltext = textBoxTitle.Text
-                                                                        namelists = GetNameArion2(linkurl)     'new function
+                                                                        namelists = GetNameArion2(linkurl)
 
 
                                                                         If scrolltext <> namelists(1) Then
@@ -528,7 +528,7 @@ Partial Public Class Form1
 
                                                                             Dim linkurl = "http://www.akous.gr/whatson/akousjazzin/NowOnAir.xml"
                                                                             scrolltext = textBoxTitle.Text
-                                                                            namelists = GetNameArion2(linkurl)     'new function
+                                                                            namelists = GetNameArion2(linkurl)
 
 
                                                                             If scrolltext <> namelists(1) Then
@@ -558,7 +558,7 @@ Partial Public Class Form1
 
                                                                                 Dim linkurl = "http://onair.e-radioplayer.com/whatson/locoradio/NowOnAir.xml"
                                                                                 scrolltext = textBoxTitle.Text
-                                                                                namelists = GetNameArion2(linkurl)     'new function
+                                                                                namelists = GetNameArion2(linkurl)
 
 
                                                                                 If scrolltext <> namelists(1) Then
@@ -589,7 +589,7 @@ Partial Public Class Form1
 
                                                                                     Dim linkurl = "http://www.1055rock.gr/player/NowOnAir.xml"
                                                                                     scrolltext = textBoxTitle.Text
-                                                                                    namelists = GetNameArion2(linkurl)     'new function
+                                                                                    namelists = GetNameArion2(linkurl)
 
 
                                                                                     If scrolltext <> namelists(1) Then
@@ -624,7 +624,7 @@ Partial Public Class Form1
                                                                                         ' feed format. namelists(1) below needs it to return
                                                                                         ' at least two items, with the title second, or the
                                                                                         ' index throws.
-                                                                                        namelists = GetNameADJ(linkurl)     'new function
+                                                                                        namelists = GetNameADJ(linkurl)
 
 
                                                                                         If scrolltext <> namelists(1) Then
@@ -657,7 +657,7 @@ Partial Public Class Form1
                                                                                             scrolltext = textBoxTitle.Text
                                                                                             ' GetNameMusic has the same requirement: at least
                                                                                             ' two items, title at index 1.
-                                                                                            namelists = GetNameMusic(linkurl)     'new function
+                                                                                            namelists = GetNameMusic(linkurl)
 
 
                                                                                             If scrolltext <> namelists(1) Then
@@ -689,7 +689,7 @@ Partial Public Class Form1
                                                                                                 scrolltext = textBoxTitle.Text
                                                                                                 ' GetNameHybrid has the same requirement: at least
                                                                                                 ' two items, title at index 1.
-                                                                                                namelists = GetNameHybrid(linkurl)     'new function
+                                                                                                namelists = GetNameHybrid(linkurl)
 
 
                                                                                                 If scrolltext <> namelists(1) Then
@@ -722,7 +722,7 @@ Partial Public Class Form1
                                                                                                     ' GetNameEasy reads differently named fields but
                                                                                                     ' returns the same shape: artist at index 0, title
                                                                                                     ' at index 1.
-                                                                                                    namelists = GetNameEasy(linkurl)     'new function
+                                                                                                    namelists = GetNameEasy(linkurl)
 
 
                                                                                                     If scrolltext <> namelists(1) Then
@@ -754,7 +754,7 @@ Partial Public Class Form1
                                                                                                         scrolltext = textBoxTitle.Text
                                                                                                         ' GetNamePop has the same requirement: at least two
                                                                                                         ' items, title at index 1.
-                                                                                                        namelists = GetNamePop(linkurl)     'new function
+                                                                                                        namelists = GetNamePop(linkurl)
 
 
                                                                                                         If scrolltext <> namelists(1) Then
@@ -830,20 +830,11 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Assigns value to target and returns that same value, so an assignment can be used inside an
-    ''' expression. Because target is ByRef, the caller's variable changes.
-    ''' </summary>
-    Private Shared Function InlineAssignHelper(Of T)(ByRef target As T, ByVal value As T) As T
-        target = value
-        Return value
-    End Function
-
-    ''' <summary>
     ''' Fetches a feed and cuts the title and artist out of the raw text by fixed character offsets
     ''' from marker strings, without an XML parser. It always returns two items, artist then title,
     ''' and "-" for both on any failure. As a side effect it also sets the artist and title fields.
     ''' </summary>
-    Public Function GetNameArion(ByVal linkurl As String) 'new function for ARION XML reader
+    Public Function GetNameArion(ByVal linkurl As String)
 
         Dim namelists As New List(Of String)
 
@@ -855,10 +846,10 @@ Partial Public Class Form1
             Dim reader As StreamReader
             Dim HTMLSource As String
 
-            Dim namefound As Integer
-            Dim artistfound As Integer
-            Dim xmlcount As Integer
-            Dim start As Integer
+            Dim titleLength As Integer
+            Dim artistStart As Integer
+            Dim artistLength As Integer
+            Dim titleStart As Integer
 
             ' HttpWebRequest's default timeout is 100 seconds. A slow feed blocks the calling
             ' worker that long before the Catch returns "-".
@@ -880,33 +871,32 @@ Partial Public Class Form1
             ' Adding 12 skips the 10-character label plus the two characters after it. Example:
             ' label at 100 gives start 112. If the label is missing, IndexOf returns -1, so start
             ' becomes 11 and the cut is taken from the wrong place.
-            start = HTMLSource.IndexOf("Song title") + 12
-            namefound = 0
+            titleStart = HTMLSource.IndexOf("Song title") + 12
 
             ' The title ends 8 characters before "Artist name". Example: "Artist name" at 140
             ' gives 132.
-            namefound = HTMLSource.IndexOf("Artist name") - 8
+            titleLength = HTMLSource.IndexOf("Artist name") - 8
 
             ' Adding 13 skips the 11-character label plus two characters. Example: label at 140
             ' gives 153.
-            artistfound = HTMLSource.IndexOf("Artist name") + 13
+            artistStart = HTMLSource.IndexOf("Artist name") + 13
 
             ' The artist ends 2 characters before the first "URL". Example: "URL" at 170 gives
             ' 168.
-            xmlcount = HTMLSource.IndexOf("URL") - 2
+            artistLength = HTMLSource.IndexOf("URL") - 2
 
             ' The end positions become lengths. The artist length is 168 - 153 = 15.
-            xmlcount = xmlcount - artistfound
+            artistLength = artistLength - artistStart
             ' The title length is 132 - 112 = 20 in the same example. A negative length, or one
             ' that runs past the end of the text, makes Substring throw, and the Catch returns
             ' "-".
-            namefound = namefound - start
+            titleLength = titleLength - titleStart
 
             ' ToUpper uses the current culture, so the upper-cased text can differ between
             ' machines. The comparison in the polling method checks this text against what is on
             ' screen.
-            title = HTMLSource.Substring(start, namefound).ToUpper
-            artist = HTMLSource.Substring(artistfound, xmlcount).ToUpper
+            title = HTMLSource.Substring(titleStart, titleLength).ToUpper
+            artist = HTMLSource.Substring(artistStart, artistLength).ToUpper
 
             ' Artist is added first and title second. The polling method depends on this order
             ' through namelists(1).
@@ -934,7 +924,7 @@ Partial Public Class Form1
     ''' Same as GetNameArion except for the end of the artist field, which is found from "ist&gt;"
     ''' instead of "URL". Each feed uses the parser whose markers it contains.
     ''' </summary>
-    Public Function GetNameArion2(ByVal linkurl As String) 'new function for ARION XML reader
+    Public Function GetNameArion2(ByVal linkurl As String)
 
         Dim namelists As New List(Of String)
 
@@ -946,10 +936,10 @@ Partial Public Class Form1
             Dim reader As StreamReader
             Dim HTMLSource As String
 
-            Dim namefound As Integer
-            Dim artistfound As Integer
-            Dim xmlcount As Integer
-            Dim start As Integer
+            Dim titleLength As Integer
+            Dim artistStart As Integer
+            Dim artistLength As Integer
+            Dim titleStart As Integer
 
             XMLRequest = CType(WebRequest.Create(linkurl), HttpWebRequest)
             XMLResponse = CType(XMLRequest.GetResponse, HttpWebResponse)
@@ -965,25 +955,24 @@ Partial Public Class Form1
 
             ' The title offsets are the same as GetNameArion: label position + 12 to "Artist name"
             ' - 8. Example: 100 and 140 give a start of 112 and a length of 20.
-            start = HTMLSource.IndexOf("Song title") + 12
-            namefound = 0
+            titleStart = HTMLSource.IndexOf("Song title") + 12
 
-            namefound = HTMLSource.IndexOf("Artist name") - 8
+            titleLength = HTMLSource.IndexOf("Artist name") - 8
 
-            artistfound = HTMLSource.IndexOf("Artist name") + 13
+            artistStart = HTMLSource.IndexOf("Artist name") + 13
 
             ' The artist ends 12 characters before the first "ist>". The text "Artist name" has no
             ' "ist>", so it does not match here. Example: "ist>" at 180 gives an end of 168. With
             ' an artist start of 153, the length is 15.
-            xmlcount = HTMLSource.IndexOf("ist>") - 12
+            artistLength = HTMLSource.IndexOf("ist>") - 12
 
             ' A missing "ist>" gives -13 here, which makes the length negative. Substring then
             ' throws and both fields become "-".
-            xmlcount = xmlcount - artistfound
-            namefound = namefound - start
+            artistLength = artistLength - artistStart
+            titleLength = titleLength - titleStart
 
-            title = HTMLSource.Substring(start, namefound).ToUpper
-            artist = HTMLSource.Substring(artistfound, xmlcount).ToUpper
+            title = HTMLSource.Substring(titleStart, titleLength).ToUpper
+            artist = HTMLSource.Substring(artistStart, artistLength).ToUpper
 
             namelists.Add(artist)
             namelists.Add(title)
@@ -1006,7 +995,7 @@ Partial Public Class Form1
     ''' Reads a feed whose fields are named songName, songTitle and songNext. It returns the same
     ''' shape as the other parsers, artist then title, with "-" for both on any failure.
     ''' </summary>
-    Public Function GetNameEasy(ByVal linkurl As String) 'new function for EASY feed reader
+    Public Function GetNameEasy(ByVal linkurl As String)
 
         Dim namelists As New List(Of String)
 
@@ -1018,10 +1007,10 @@ Partial Public Class Form1
             Dim reader As StreamReader
             Dim HTMLSource As String
 
-            Dim namefound As Integer
-            Dim artistfound As Integer
-            Dim xmlcount As Integer
-            Dim start As Integer
+            Dim artistLength As Integer
+            Dim titleStart As Integer
+            Dim titleLength As Integer
+            Dim artistStart As Integer
 
             XMLRequest = CType(WebRequest.Create(linkurl), HttpWebRequest)
             XMLResponse = CType(XMLRequest.GetResponse, HttpWebResponse)
@@ -1035,30 +1024,28 @@ Partial Public Class Form1
                 XMLResponse.Close()
             End Using
 
-            ' Here start marks the artist: the label position + 10. Example: "songName" at 50
+            ' The artist starts at the label position + 10. Example: "songName" at 50
             ' gives 60.
-            start = HTMLSource.IndexOf("songName") + 10
-            namefound = 0
+            artistStart = HTMLSource.IndexOf("songName") + 10
 
             ' The artist ends 15 characters before "songTitle". Example: "songTitle" at 90 gives
             ' 75, so the artist length is 15.
-            namefound = HTMLSource.IndexOf("songTitle") - 15
+            artistLength = HTMLSource.IndexOf("songTitle") - 15
 
-            ' In this function artistfound marks the start of the title, at the "songTitle" label
-            ' + 11. Example: 90 gives 101.
-            artistfound = HTMLSource.IndexOf("songTitle") + 11
+            ' The title starts at the "songTitle" label + 11. Example: 90 gives 101.
+            titleStart = HTMLSource.IndexOf("songTitle") + 11
 
             ' The title ends 15 characters before "songNext". Example: "songNext" at 140 gives
             ' 125, so the title length is 125 - 101 = 24.
-            xmlcount = HTMLSource.IndexOf("songNext") - 15
+            titleLength = HTMLSource.IndexOf("songNext") - 15
 
-            xmlcount = xmlcount - artistfound
-            namefound = namefound - start
+            titleLength = titleLength - titleStart
+            artistLength = artistLength - artistStart
 
             ' Here the first cut is the artist and the second is the title, the reverse of the
             ' GetNameArion pair.
-            artist = HTMLSource.Substring(start, namefound).ToUpper
-            title = HTMLSource.Substring(artistfound, xmlcount).ToUpper
+            artist = HTMLSource.Substring(artistStart, artistLength).ToUpper
+            title = HTMLSource.Substring(titleStart, titleLength).ToUpper
 
             ' The list order stays artist then title, matching the other parsers, so namelists(1)
             ' in the caller is still the title.
@@ -1084,7 +1071,7 @@ Partial Public Class Form1
     ''' Reads a feed of artist and title elements, &lt;artist&gt;ARTIST&lt;/artist&gt;&lt;title&gt;TITLE&lt;/title&gt;.
     ''' Same shape as the other parsers: artist then title, "-" for both on any failure.
     ''' </summary>
-    Public Function GetNameADJ(ByVal linkurl As String) 'new function
+    Public Function GetNameADJ(ByVal linkurl As String)
 
         Dim namelists As New List(Of String)
 
@@ -1112,7 +1099,7 @@ Partial Public Class Form1
     ''' Reads a feed in JSON, {"artist":"ARTIST","title":"TITLE"}.
     ''' Same shape as the other parsers: artist then title, "-" for both on any failure.
     ''' </summary>
-    Public Function GetNameMusic(ByVal linkurl As String) 'new function
+    Public Function GetNameMusic(ByVal linkurl As String)
 
         Dim namelists As New List(Of String)
 
@@ -1141,7 +1128,7 @@ Partial Public Class Form1
     ''' Reads a feed of one line of text, ARTIST - TITLE.
     ''' Same shape as the other parsers: artist then title, "-" for both on any failure.
     ''' </summary>
-    Public Function GetNameHybrid(ByVal linkurl As String) 'new function
+    Public Function GetNameHybrid(ByVal linkurl As String)
 
         Dim namelists As New List(Of String)
 
@@ -1170,7 +1157,7 @@ Partial Public Class Form1
     ''' Reads a feed of one element with artist and title attributes, &lt;song artist="ARTIST" title="TITLE" /&gt;.
     ''' Same shape as the other parsers: artist then title, "-" for both on any failure.
     ''' </summary>
-    Public Function GetNamePop(ByVal linkurl As String) 'new function
+    Public Function GetNamePop(ByVal linkurl As String)
 
         Dim namelists As New List(Of String)
 
