@@ -55,28 +55,23 @@ Public Class frmNotification
 
         ' Add any initialization after the InitializeComponent() call.
         Try
-            Dim fromfile As String = ""
             ' Any failure in the artwork lookup, download or image decode falls through to the
             ' station logo.
-            fromfile = Form1.GetArtWork(message2, message1, Form1.myApiKey)
-            Dim bm As New Bitmap(New IO.MemoryStream(New System.Net.WebClient().DownloadData(fromfile)))
-            PictureBox1.Image = bm
+            Dim artworkUrl As String = Form1.GetArtWork(message2, message1, Form1.myApiKey)
+            PictureBox1.Image = New Bitmap(New IO.MemoryStream(New System.Net.WebClient().DownloadData(artworkUrl)))
         Catch ex As Exception
             Try
                 Try
                     ' Try the embedded logo named by CurrentLogo, then a .jpg in the Logos folder
                     ' beside the executable, then the embedded Radion.png.
                     im = Logos.Logos.Logos.GetImageByResourceName(My.Settings.CurrentLogo & ".jpg")
-                    Dim bm2 As New Bitmap(im)
-                    PictureBox1.Image = bm2
+                    PictureBox1.Image = New Bitmap(im)
                 Catch
-                    Dim bm As New Bitmap(IO.Path.Combine(Application.StartupPath, "Logos", My.Settings.CurrentLogo & ".jpg"))
-                    PictureBox1.Image = bm
+                    PictureBox1.Image = New Bitmap(IO.Path.Combine(Application.StartupPath, "Logos", My.Settings.CurrentLogo & ".jpg"))
                 End Try
             Catch ex2 As Exception
                 im = Logos.Logos.Logos.GetImageByResourceName("Radion.png")
-                Dim bm3 As New Bitmap(im)
-                PictureBox1.Image = bm3
+                PictureBox1.Image = New Bitmap(im)
             End Try
         End Try
         ' Blend over 500 ms. The direction is set later, in Shown.
