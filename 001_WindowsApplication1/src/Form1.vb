@@ -10,8 +10,8 @@ Public Class Form1
     Dim newestversion2 As String
 #Region "Private Fields"
 
-    Private i As Integer = 1
-    Private list1 As New List(Of String)()
+    Private fileNumber As Integer = 1
+    Private updateUrls As New List(Of String)()
     Private _downloadUrls As New Queue(Of String)()
     Dim client As New WebClient()
     Private handlersAdded As Boolean
@@ -30,15 +30,15 @@ Public Class Form1
         Dim LatestVersion = ns.GetName("LatestVersion")
         Dim DlDb = ns.GetName("DlDb")
         Dim xmlsettings As String = String.Format("{0}\MySettings.xml", Application.StartupPath)
-        Dim plevel As XDocument = XDocument.Load(xmlsettings)
+        Dim xSettings As XDocument = XDocument.Load(xmlsettings)
 
-        Dim userlanguage = CStr(plevel.Descendants(language).Value)
+        Dim userlanguage = xSettings.Descendants(language).Value
         Dim xmllanguage As String = String.Format("{0}\Languages\{1}.xml", Application.StartupPath, userlanguage)
-        Dim langue As XDocument = XDocument.Load(xmllanguage)
+        Dim xLang As XDocument = XDocument.Load(xmllanguage)
 
-        Label6.Text = langue.Descendants(NewVersion3).Value
-        Label1.Text = langue.Descendants(YourVersion).Value
-        Label2.Text = langue.Descendants(LatestVersion).Value
+        Label6.Text = xLang.Descendants(NewVersion3).Value
+        Label1.Text = xLang.Descendants(YourVersion).Value
+        Label2.Text = xLang.Descendants(LatestVersion).Value
 
         Label3.Left = Label1.Left + Label1.Width + 1
         Label4.Left = Label2.Left + Label2.Width + 1
@@ -46,7 +46,7 @@ Public Class Form1
         Label7.Left = 0
         Label7.Width = Me.Width
 
-        Dim delfile As String = (Path.GetTempPath() & "\Logos.dll")
+        Dim delfile As String = Path.GetTempPath() & "\Logos.dll"
 
 
         If File.Exists(delfile) Then
@@ -58,22 +58,22 @@ Public Class Form1
         End If
 
         'Finds LATEST VERSION
-        Dim request2 As HttpWebRequest = WebRequest.Create("https://updates.example/files/LogosELVersion.txt")
-        Dim response2 As HttpWebResponse = request2.GetResponse()
-        Dim reader2 As New StreamReader(response2.GetResponseStream())
+        Dim request As HttpWebRequest = WebRequest.Create("https://updates.example/files/LogosELVersion.txt")
+        Dim response As HttpWebResponse = request.GetResponse()
+        Dim reader As New StreamReader(response.GetResponseStream())
 
-        Dim le = reader2.ReadToEnd()
-        reader2.Close()
-        response2.Close()
-        Label4.Text = le
+        Dim latest = reader.ReadToEnd()
+        reader.Close()
+        response.Close()
+        Label4.Text = latest
         'Finds your version
-        Label3.Text = GetFileVersionInfo((Application.StartupPath + "\Logos\Logos.dll")).ToString()
-        list1.Add("https://updates.example/files/db.ron")
-        list1.Add("https://updates.example/files/Logos.dll")
-        downloadFile(list1)
+        Label3.Text = GetFileVersionInfo(Application.StartupPath + "\Logos\Logos.dll").ToString()
+        updateUrls.Add("https://updates.example/files/db.ron")
+        updateUrls.Add("https://updates.example/files/Logos.dll")
+        downloadFile(updateUrls)
 
 
-        Label7.Text = langue.Descendants(DlDb).Value
+        Label7.Text = xLang.Descendants(DlDb).Value
     End Sub
 
     Private Sub _DownloadFileCompleted(ByVal sender As Object, ByVal e As AsyncCompletedEventArgs)
@@ -84,11 +84,11 @@ Public Class Form1
         Dim Apply = ns.GetName("Apply")
 
         Dim xmlsettings As String = String.Format("{0}\MySettings.xml", Application.StartupPath)
-        Dim plevel As XDocument = XDocument.Load(xmlsettings)
+        Dim xSettings As XDocument = XDocument.Load(xmlsettings)
 
-        Dim userlanguage = CStr(plevel.Descendants(language).Value)
+        Dim userlanguage = xSettings.Descendants(language).Value
         Dim xmllanguage As String = String.Format("{0}\Languages\{1}.xml", Application.StartupPath, userlanguage)
-        Dim langue As XDocument = XDocument.Load(xmllanguage)
+        Dim xLang As XDocument = XDocument.Load(xmllanguage)
 
         If e.Cancelled Then
             client.CancelAsync()
@@ -104,14 +104,14 @@ Public Class Form1
 
             Return
         End If
-        If i < 2 Then
-            downloadFile(list1)
+        If fileNumber < updateUrls.Count Then
+            downloadFile(updateUrls)
             Label5.Text = "0%"
-            Label7.Text = langue.Descendants(DlLogos).Value
-            i += 1
+            Label7.Text = xLang.Descendants(DlLogos).Value
+            fileNumber += 1
         Else
-            Label7.Text = langue.Descendants(Apply).Value
-            KillMeltemi()
+            Label7.Text = xLang.Descendants(Apply).Value
+            ApplyUpdate()
 
         End If
 
@@ -124,7 +124,7 @@ Public Class Form1
 
     End Sub
 #Region "Public Methods"
-    Private Sub KillMeltemi()
+    Private Sub ApplyUpdate()
 
         Dim players() As Process = Process.GetProcessesByName("Meltemi")
         For Each myProcess In players
@@ -136,10 +136,10 @@ Public Class Form1
             myProcess.Close()
         Next myProcess
 
-        My.Computer.FileSystem.CopyFile((Path.GetTempPath() & "\Logos.dll"), (Application.StartupPath & "\Logos\Logos.dll"), True)
-        My.Computer.FileSystem.CopyFile((Path.GetTempPath() & "\db.ron"), (Application.StartupPath & "\Database\db.ron"), True)
-        My.Computer.FileSystem.DeleteFile((Path.GetTempPath() & "\db.ron"))
-        My.Computer.FileSystem.DeleteFile((Path.GetTempPath() & "\Logos.dll"))
+        My.Computer.FileSystem.CopyFile(Path.GetTempPath() & "\Logos.dll", Application.StartupPath & "\Logos\Logos.dll", True)
+        My.Computer.FileSystem.CopyFile(Path.GetTempPath() & "\db.ron", Application.StartupPath & "\Database\db.ron", True)
+        My.Computer.FileSystem.DeleteFile(Path.GetTempPath() & "\db.ron")
+        My.Computer.FileSystem.DeleteFile(Path.GetTempPath() & "\Logos.dll")
         If players.Length > 0 Then Process.Start(Path.Combine(Application.StartupPath, "Meltemi.exe"))
 
         Application.Exit()
