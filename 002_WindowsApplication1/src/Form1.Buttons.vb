@@ -56,17 +56,17 @@ Partial Public Class Form1
             reader.Close()
 
             If lineFound = True Then
-                'here wen need to find the nb of the line we want to remove..
+                ' Finds the station's row in dtPeople; its line in the file is lineIndex.
                 Dim index As Integer = 0
-                Dim index2 As Integer = 0
+                Dim rowIndex As Integer = 0
                 For Each dr As DataRow In dtPeople.Rows
                     ' The column is looked up by the Station text of the current language file, so
                     ' the table's column names must match the active language or DataRow.Item
                     ' throws ArgumentException.
                     If dr.Item(xLang.Descendants(stationColumn).Value).ToString = StationToDelete Then
-                        ' A later matching row overwrites index2, so with duplicate names the last
+                        ' A later matching row overwrites rowIndex, so with duplicate names the last
                         ' row wins.
-                        index2 = index
+                        rowIndex = index
                     End If
                     index += 1
                 Next
@@ -77,17 +77,16 @@ Partial Public Class Form1
                 ' the append below, the edited station moves to the end of both the file and the
                 ' grid.
                 RemoveAtLine(userDbFile, lineIndex)
-                dtPeople.Rows(index2).Delete()
+                dtPeople.Rows(rowIndex).Delete()
             End If
 
-            Dim myDb As String = Application.StartupPath & "\Database\userdb.ron"
-            If File.Exists(myDb) = False Then
+            If File.Exists(userDbFile) = False Then
                 ' Dispose closes the handle File.Create leaves open; without it the StreamWriter
                 ' below cannot open the file because it is still in use.
-                File.Create(myDb).Dispose()
+                File.Create(userDbFile).Dispose()
             End If
             ' True opens the file in append mode, so existing lines are kept.
-            Dim sw As New StreamWriter(myDb, True)
+            Dim sw As New StreamWriter(userDbFile, True)
             ' Fields are joined with bare commas, so none may contain a comma; the reading loop
             ' above depends on the name coming first.
             sw.WriteLine(newname & "," & newgenre & "," & newcity & "," & newcountry & "," & newlogo & "," & newurl)
